@@ -1,0 +1,89 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program as a user would: tool buttons and mouse events through the program's own
+''' handlers, and modal dialogs answered from a timer while they are up.
+''' </summary>
+Public Module Helpers
+
+    Public Function StartMainForm() As MainForm
+        Dim form As New MainForm
+        form.Show()
+        Return form
+    End Function
+
+    Public Sub Raise(ByVal c As Object, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
+    ''' <summary>The shapes of the drawing, back to front.</summary>
+    Public Function Shapes(ByVal form As MainForm) As ArrayList
+        Dim objects As Object = GetType(MainForm).GetField("objects", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+        Return CType(GetType(GraphicsObjects).GetField("gcollection", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objects), ArrayList)
+    End Function
+
+    ''' <summary>Pushes or releases the tool button at index, as a click on it does.</summary>
+    Public Sub ClickTool(ByVal form As MainForm, ByVal index As Integer)
+        Dim b As ToolBarButton = form.ToolPanel1.ToolBar1.Buttons(index)
+        b.Pushed = Not b.Pushed
+        Raise(form.ToolPanel1.ToolBar1, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
+    End Sub
+
+    ''' <summary>Canvas pixels for a length in millimetres.</summary>
+    Public Function Px(ByVal panel As GraphicsPanel, ByVal mm As Single) As Integer
+        Return CInt(mm * panel.DrawPanel.CreateGraphics().DpiX / 25.4F)
+    End Function
+
+    ''' <summary>The canvas as it is painted now.</summary>
+    Public Function Canvas(ByVal panel As GraphicsPanel) As Bitmap
+        Dim bmp As New Bitmap(panel.DrawPanel.Width, panel.DrawPanel.Height)
+        panel.DrawPanel.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+        Return bmp
+    End Function
+
+    ''' <summary>Presses at (x1, y1), moves to and releases at (x2, y2), in canvas pixels.</summary>
+    Public Sub Drag(ByVal panel As GraphicsPanel, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+        Raise(panel.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
+        Raise(panel.DrawPanel, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
+        Raise(panel.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    End Sub
+
+    Public Sub DoubleClick(ByVal panel As GraphicsPanel, ByVal x As Integer, ByVal y As Integer)
+        Drag(panel, x, y, x, y)
+        Raise(panel.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 2, x, y, 0))
+        Raise(panel.DrawPanel, "OnDoubleClick", EventArgs.Empty)
+        Raise(panel.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialog: fill, given the dialog, sets it up; then it is accepted or
+    ''' cancelled. The function returned gives the dialog's title, Nothing while none came up.
+    ''' </summary>
+    Public Function Answer(ByVal accept As Boolean, Optional ByVal fill As Action(Of Form) = Nothing) As Func(Of String)
+        Dim title As String = Nothing
+        Dim t As New Timer
+        t.Interval = 100
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal AndAlso f.Visible Then
+                                       t.Stop()
+                                       title = f.Text
+                                       If fill IsNot Nothing Then fill(f)
+                                       If accept AndAlso f.AcceptButton Is Nothing Then
+                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                       ElseIf accept Then
+                                           f.AcceptButton.PerformClick()
+                                       Else
+                                           f.DialogResult = DialogResult.Cancel
+                                       End If
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return Function() title
+    End Function
+
+End Module
