@@ -76,12 +76,9 @@ Partial Public Class GraphicsPanel
         Dim g As Graphics = DrawPanel.CreateGraphics
         Dim PointFArray(0) As PointF
 
-        g.PageUnit = GraphicsUnit.Millimeter
-        ' The translation comes after the page unit is set to millimetres, so scrolloffset, and
-        ' with it each scroll bar value, counts in millimetres.
-        g.TranslateTransform(-scrolloffset.X, -scrolloffset.Y)
-        PointFArray(0) = New PointF(dot.X, dot.Y)
-        g.TransformPoints(CoordinateSpace.Page, CoordinateSpace.Device, PointFArray)
+        ' A pixel is 25.4 / DPI millimetres. Paint translates after setting the page unit, so
+        ' scrolloffset, and with it each scroll bar value, counts in millimetres and is added back.
+        PointFArray(0) = New PointF(dot.X * 25.4F / g.DpiX + scrolloffset.X, dot.Y * 25.4F / g.DpiY + scrolloffset.Y)
         g.Dispose()
         Return PointFArray(0)
     End Function
