@@ -47,13 +47,19 @@ Public Class TextObject
                 Dim fo As Font
                 Try
                     ' If creating the named font throws, the generic monospace family is used at
-                    ' the same point size.
-                    fo = New Font(FontName, FontPt, FontStyle.Regular, GraphicsUnit.Point)
+                    ' the same point size, given in millimetres as world units.
+                    fo = New Font(FontName, FontPt * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
                 Catch err As Exception
-                    fo = New Font(FontFamily.GenericMonospace, _fontpt, FontStyle.Regular, GraphicsUnit.Point)
+                    fo = New Font(FontFamily.GenericMonospace, _fontpt * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
                 End Try
-                ' The text is laid out and wrapped inside rect.
+                ' The text is laid out and wrapped inside rect. Mono's libgdiplus reads a layout
+                ' rectangle in pixels whatever the page unit, so the millimetres go into the world
+                ' transform and the page unit is pixels while the text is drawn.
+                Dim state As Drawing2D.GraphicsState = g.Save()
+                g.PageUnit = GraphicsUnit.Pixel
+                g.ScaleTransform(g.DpiX / 25.4F, g.DpiY / 25.4F, Drawing2D.MatrixOrder.Append)
                 g.DrawString(FontText, fo, br, rect)
+                g.Restore(state)
             End If
         End If
     End Sub
