@@ -43,6 +43,15 @@ Public Module Helpers
         Return bmp
     End Function
 
+    Public Function HasColour(ByVal bmp As Bitmap, ByVal r As Rectangle, ByVal c As Color) As Boolean
+        For x As Integer = r.Left To r.Right - 1
+            For y As Integer = r.Top To r.Bottom - 1
+                If bmp.GetPixel(x, y).ToArgb() = c.ToArgb() Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
     ''' <summary>Presses at (x1, y1), moves to and releases at (x2, y2), in canvas pixels.</summary>
     Public Sub Drag(ByVal panel As GraphicsPanel, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         Raise(panel.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
@@ -57,30 +66,47 @@ Public Module Helpers
         Raise(panel.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
     End Sub
 
+    ''' <summary>A path for a file named name in a new empty folder, quick to list in a file dialog.</summary>
+    Public Function NewFile(ByVal name As String) As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        Return IO.Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>Dialogs up and taken by an answer, so that each answer takes its own.</summary>
+    Private taken As New List(Of Form)
+
     ''' <summary>
     ''' Answers the next modal dialog: fill, given the dialog, sets it up; then it is accepted or
-    ''' cancelled. The function returned gives the dialog's title, Nothing while none came up.
+    ''' cancelled, again at each tick until it is hidden (dialogs are shown again later). The function returned gives the dialog's
+    ''' title, Nothing while none came up.
     ''' </summary>
     Public Function Answer(ByVal accept As Boolean, Optional ByVal fill As Action(Of Form) = Nothing) As Func(Of String)
         Dim title As String = Nothing
+        Dim mine As Form = Nothing
         Dim t As New Timer
         t.Interval = 100
         AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal AndAlso f.Visible Then
-                                       t.Stop()
-                                       title = f.Text
-                                       If fill IsNot Nothing Then fill(f)
-                                       If accept AndAlso f.AcceptButton Is Nothing Then
-                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                       ElseIf accept Then
-                                           f.AcceptButton.PerformClick()
-                                       Else
-                                           f.DialogResult = DialogResult.Cancel
-                                       End If
-                                       Exit For
-                                   End If
-                               Next
+                               If mine Is Nothing Then
+                                   mine = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not taken.Contains(f))
+                                   If mine Is Nothing Then Return
+                                   taken.Add(mine)
+                                   AddHandler mine.VisibleChanged, Sub()
+                                                                       If t.Enabled AndAlso Not mine.Visible Then
+                                                                           t.Stop()
+                                                                           taken.Remove(mine)
+                                                                       End If
+                                                                   End Sub
+                                   title = mine.Text
+                                   If fill IsNot Nothing Then fill(mine)
+                               End If
+                               If accept AndAlso mine.AcceptButton Is Nothing Then
+                                   mine.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                               ElseIf accept Then
+                                   mine.AcceptButton.PerformClick()
+                               Else
+                                   mine.DialogResult = DialogResult.Cancel
+                               End If
                            End Sub
         t.Start()
         Return Function() title
