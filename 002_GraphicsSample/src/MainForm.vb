@@ -109,6 +109,9 @@ Public Class MainForm
                 ' 逆シリアル化
                 Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter()
                 Dim obj As GraphicsObjects
+                ' Mono's SoapFormatter reads for ever when the root holds no SOAP Body, so such a
+                ' file fails here, like any other file that is no drawing.
+                If New System.Xml.XPath.XPathDocument(OpenFileDialog1.FileName).CreateNavigator().SelectSingleNode("/*/*[local-name()='Body' and namespace-uri()='http://schemas.xmlsoap.org/soap/envelope/']") Is Nothing Then Throw New System.Xml.XmlException()
                 obj = CType(formatter.Deserialize(st), GraphicsObjects)
                 st.Close()
                 Call Init()
