@@ -43,9 +43,12 @@ Partial Public Class GraphicsPanel
     End Property
     Public WriteOnly Property Objects() As GraphicsObjects
         Set(ByVal Value As GraphicsObjects)
-            ' Replacing the collection returns the view to the origin. scrolloffset is cleared
-            ' here as well because a scroll bar already at 0 raises no ValueChanged.
+            ' Replacing the collection returns the view to the origin and drops the selection.
+            ' scrolloffset is cleared here as well because a scroll bar already at 0 raises no
+            ' ValueChanged.
             gobjects = Value
+            hitObject = Nothing
+            RaiseEvent SelectedObjectChanged(Nothing)
             HScrollBar1.Value = 0
             VScrollBar1.Value = 0
             scrolloffset = New PointF(0, 0)
