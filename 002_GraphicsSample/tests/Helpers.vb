@@ -20,7 +20,10 @@ Public Module Helpers
 
     ''' <summary>The shapes of the drawing, back to front.</summary>
     Public Function Shapes(ByVal form As MainForm) As ArrayList
-        Dim objects As Object = GetType(MainForm).GetField("objects", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+        Return Shapes(CType(GetType(MainForm).GetField("objects", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), GraphicsObjects))
+    End Function
+
+    Public Function Shapes(ByVal objects As GraphicsObjects) As ArrayList
         Return CType(GetType(GraphicsObjects).GetField("gcollection", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objects), ArrayList)
     End Function
 

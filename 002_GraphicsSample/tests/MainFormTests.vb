@@ -44,13 +44,16 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub NewEmptiesTheDrawingAndResetsTheColours()
+    Public Sub NewEmptiesTheDrawingAndResetsColoursAndSelection()
         Using form As MainForm = StartMainForm()
             form.ToolPanel1.FillCol = Color.Red
             form.ToolPanel1.LineColNone.Checked = True
             DrawBox(form, 10, 10)
+            Click(form, 15, 15)
             form.NewMenu.PerformClick()
             Assert.Empty(Shapes(form))
+            Assert.False(form.GraphicsPanel1.isSelected())
+            Assert.False(form.DeleteMenu.Enabled)
             Assert.Equal(Color.Black, form.GraphicsPanel1.LineColor)
             Assert.Equal(Color.Empty, form.GraphicsPanel1.FillColor)
             Assert.True(form.ToolPanel1.FillColNone.Checked)
