@@ -12,11 +12,9 @@ Public Class DrawingTests
     Public Sub LineRunsFromPressToReleaseInTheLineColour()
         Using form As MainForm = StartMainForm()
             Dim p As GraphicsPanel = form.GraphicsPanel1
-            ClickTool(form, 0)
-            Drag(p, Px(p, 40), Px(p, 30), Px(p, 10), Px(p, 10))
-            Dim l As Line = Assert.IsType(Of Line)(Shapes(form)(0))
+            Dim l As Line = Assert.IsType(Of Line)(Draw(form, 0, 40, 30, 10, 10))
             AssertAt(40, 30, l.Position)
-            AssertAt(10, 10, New PointF(l.Position.X + l.Size.Width, l.Position.Y + l.Size.Height))
+            AssertAt(10, 10, l.Position + l.Size)
             Assert.Equal(Color.Black, l.LineColor)
             Assert.True(HasColour(Canvas(p), New Rectangle(Px(p, 25) - 2, Px(p, 20) - 2, 5, 5), Color.Black))
             Assert.Equal(_Const.SelectedTool.None, p.Tool)
@@ -29,13 +27,9 @@ Public Class DrawingTests
         Using form As MainForm = StartMainForm()
             Dim p As GraphicsPanel = form.GraphicsPanel1
             form.ToolPanel1.FillCol = Color.Red
-            ClickTool(form, 1)
-            Drag(p, Px(p, 40), Px(p, 40), Px(p, 10), Px(p, 20))
+            Assert.IsType(Of Box)(Draw(form, 1, 40, 40, 10, 20))
             form.ToolPanel1.LineColNone.Checked = True
-            ClickTool(form, 2)
-            Drag(p, Px(p, 50), Px(p, 50), Px(p, 90), Px(p, 70))
-            Assert.IsType(Of Box)(Shapes(form)(0))
-            Assert.IsType(Of Circle)(Shapes(form)(1))
+            Assert.IsType(Of Circle)(Draw(form, 2, 50, 50, 90, 70))
             Dim bmp As Bitmap = Canvas(p)
             Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(Px(p, 25), Px(p, 30)).ToArgb())
             Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(Px(p, 10), Px(p, 30)).ToArgb())
@@ -50,15 +44,13 @@ Public Class DrawingTests
         Using form As MainForm = StartMainForm()
             Dim p As GraphicsPanel = form.GraphicsPanel1
             form.ToolPanel1.FillCol = Color.Blue
-            ClickTool(form, 3)
             Answer(True, Sub(f)
                              Dim t As TextForm = CType(f, TextForm)
                              t.FontList.Text = t.FontList.Items(0).ToString()
                              t.FontSize.Value = 20
                              t.TextBox1.Text = "あいう" & vbCrLf & "えお"
                          End Sub)
-            Drag(p, Px(p, 10), Px(p, 10), Px(p, 60), Px(p, 40))
-            Dim text As TextObject = Assert.IsType(Of TextObject)(Shapes(form)(0))
+            Dim text As TextObject = Assert.IsType(Of TextObject)(Draw(form, 3, 10, 10, 60, 40))
             Assert.Equal(FontFamily.Families(0).Name, text.FontName)
             Assert.Equal(20.0F, text.FontPt)
             Assert.Equal("あいう" & vbCrLf & "えお", text.FontText)
@@ -70,51 +62,39 @@ Public Class DrawingTests
     <Fact>
     Public Sub TextToolCancelledLeavesNothing()
         Using form As MainForm = StartMainForm()
-            ClickTool(form, 3)
             Dim title As Func(Of String) = Answer(False)
-            Drag(form.GraphicsPanel1, 10, 10, 100, 60)
+            Assert.Null(Draw(form, 3, 10, 10, 60, 40))
             Assert.Equal("テキストの入力", title())
-            Assert.Empty(Shapes(form))
         End Using
     End Sub
 
     <Fact>
     Public Sub DoubleClickEditsATextOnOKAndKeepsItOnCancel()
         Using form As MainForm = StartMainForm()
-            Dim p As GraphicsPanel = form.GraphicsPanel1
-            ClickTool(form, 3)
             Answer(True, Sub(f) CType(f, TextForm).TextBox1.Text = "前")
-            Drag(p, 10, 10, 100, 60)
-            Dim text As TextObject = CType(Shapes(form)(0), TextObject)
+            Dim text As TextObject = CType(Draw(form, 3, 10, 10, 60, 40), TextObject)
             Answer(True, Sub(f)
                              Dim t As TextForm = CType(f, TextForm)
                              Assert.Equal("前", t.TextBox1.Text)
                              t.TextBox1.Text = "後"
                              t.FontSize.Value = 12
                          End Sub)
-            DoubleClick(p, 50, 30)
+            DoubleClick(form, 30, 20)
             Assert.Equal("後", text.FontText)
             Assert.Equal(12.0F, text.FontPt)
             Answer(False, Sub(f) CType(f, TextForm).TextBox1.Text = "取消")
-            DoubleClick(p, 50, 30)
+            DoubleClick(form, 30, 20)
             Assert.Equal("後", text.FontText)
         End Using
     End Sub
 
     <Fact>
     Public Sub ImageFillsTheFrame()
-        Dim file As String = NewFile("image.png")
-        Using img As New Bitmap(64, 64)
-            Graphics.FromImage(img).Clear(Color.Lime)
-            img.Save(file, Imaging.ImageFormat.Png)
-        End Using
         Using form As MainForm = StartMainForm()
             Dim p As GraphicsPanel = form.GraphicsPanel1
-            ClickTool(form, 4)
-            p.OpenFileDialog1.FileName = file
+            p.OpenFileDialog1.FileName = LimeImage()
             Answer(True)
-            Drag(p, Px(p, 10), Px(p, 10), Px(p, 50), Px(p, 30))
-            Assert.IsType(Of BitmapObject)(Shapes(form)(0))
+            Assert.IsType(Of BitmapObject)(Draw(form, 4, 10, 10, 50, 30))
             Dim bmp As Bitmap = Canvas(p)
             Assert.Equal(Color.Lime.ToArgb(), bmp.GetPixel(Px(p, 30), Px(p, 20)).ToArgb())
             Assert.Equal(Color.Lime.ToArgb(), bmp.GetPixel(Px(p, 14), Px(p, 26)).ToArgb())
@@ -127,18 +107,13 @@ Public Class DrawingTests
         Dim file As String = NewFile("text.png")
         IO.File.WriteAllText(file, "no image")
         Using form As MainForm = StartMainForm()
-            Dim p As GraphicsPanel = form.GraphicsPanel1
-            ClickTool(form, 4)
-            p.OpenFileDialog1.FileName = file
+            form.GraphicsPanel1.OpenFileDialog1.FileName = file
             Answer(True)
             Dim message As Func(Of String) = Answer(True)
-            Drag(p, 10, 10, 100, 60)
+            Assert.Null(Draw(form, 4, 10, 10, 50, 30))
             Assert.NotNull(message())
-            Assert.Empty(Shapes(form))
-            ClickTool(form, 4)
             Answer(False)
-            Drag(p, 10, 10, 100, 60)
-            Assert.Empty(Shapes(form))
+            Assert.Null(Draw(form, 4, 10, 10, 50, 30))
         End Using
     End Sub
 
@@ -148,12 +123,10 @@ Public Class DrawingTests
             Dim p As GraphicsPanel = form.GraphicsPanel1
             p.HScrollBar1.Value = 50
             p.VScrollBar1.Value = 100
-            ClickTool(form, 1)
-            Drag(p, Px(p, 10), Px(p, 20), Px(p, 30), Px(p, 40))
-            Dim box As Box = Assert.IsType(Of Box)(Shapes(form)(0))
+            Dim box As Box = Assert.IsType(Of Box)(Draw(form, 1, 10, 20, 30, 40))
             AssertAt(60, 120, box.Position)
             Assert.Equal(Color.Black.ToArgb(), Canvas(p).GetPixel(Px(p, 10), Px(p, 30)).ToArgb())
-            Drag(p, Px(p, 20), Px(p, 30), Px(p, 20), Px(p, 30))
+            Click(form, 20, 30)
             Assert.True(p.isSelected())
         End Using
     End Sub

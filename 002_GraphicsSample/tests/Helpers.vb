@@ -55,25 +55,53 @@ Public Module Helpers
         Return False
     End Function
 
-    ''' <summary>Presses at (x1, y1), moves to and releases at (x2, y2), in canvas pixels.</summary>
-    Public Sub Drag(ByVal panel As GraphicsPanel, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
-        Raise(panel.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
-        Raise(panel.DrawPanel, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
-        Raise(panel.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    ''' <summary>Presses at (x1, y1), moves to and releases at (x2, y2), in millimetres.</summary>
+    Public Sub Drag(ByVal form As MainForm, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
+        Dim p As GraphicsPanel = form.GraphicsPanel1
+        Raise(p.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Px(p, x1), Px(p, y1), 0))
+        Raise(p.DrawPanel, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, Px(p, x2), Px(p, y2), 0))
+        Raise(p.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, Px(p, x2), Px(p, y2), 0))
     End Sub
 
-    Public Sub DoubleClick(ByVal panel As GraphicsPanel, ByVal x As Integer, ByVal y As Integer)
-        Drag(panel, x, y, x, y)
-        Raise(panel.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 2, x, y, 0))
-        Raise(panel.DrawPanel, "OnDoubleClick", EventArgs.Empty)
-        Raise(panel.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    Public Sub Click(ByVal form As MainForm, ByVal x As Single, ByVal y As Single)
+        Drag(form, x, y, x, y)
     End Sub
+
+    Public Sub DoubleClick(ByVal form As MainForm, ByVal x As Single, ByVal y As Single)
+        Click(form, x, y)
+        Dim p As GraphicsPanel = form.GraphicsPanel1
+        Raise(p.DrawPanel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 2, Px(p, x), Px(p, y), 0))
+        Raise(p.DrawPanel, "OnDoubleClick", EventArgs.Empty)
+        Raise(p.DrawPanel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, Px(p, x), Px(p, y), 0))
+    End Sub
+
+    ''' <summary>
+    ''' Pushes the tool button at index and drags from (x1, y1) to (x2, y2) mm. Returns the new
+    ''' shape, or Nothing when none was added.
+    ''' </summary>
+    Public Function Draw(ByVal form As MainForm, ByVal index As Integer, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single) As GraphicBase
+        Dim count As Integer = Shapes(form).Count
+        ClickTool(form, index)
+        Drag(form, x1, y1, x2, y2)
+        If Shapes(form).Count = count Then Return Nothing
+        Return CType(Shapes(form)(count), GraphicBase)
+    End Function
 
     ''' <summary>A path for a file named name in a new empty folder, quick to list in a file dialog.</summary>
     Public Function NewFile(ByVal name As String) As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(folder)
         Return IO.Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>A new lime green PNG file.</summary>
+    Public Function LimeImage() As String
+        Dim file As String = NewFile("image.png")
+        Using img As New Bitmap(64, 64)
+            Graphics.FromImage(img).Clear(Color.Lime)
+            img.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        Return file
     End Function
 
     ''' <summary>Dialogs up and taken by an answer, so that each answer takes its own.</summary>

@@ -5,15 +5,8 @@ Public Class MainFormTests
 
     ''' <summary>Draws a box from (x, y) to (x + 20, y + 10) mm with the tool panel's colours.</summary>
     Private Function DrawBox(ByVal form As MainForm, ByVal x As Single, ByVal y As Single) As Box
-        Dim p As GraphicsPanel = form.GraphicsPanel1
-        ClickTool(form, 1)
-        Drag(p, Px(p, x), Px(p, y), Px(p, x + 20), Px(p, y + 10))
-        Return CType(Shapes(form)(Shapes(form).Count - 1), Box)
+        Return CType(Draw(form, 1, x, y, x + 20, y + 10), Box)
     End Function
-
-    Private Sub Click(ByVal form As MainForm, ByVal x As Single, ByVal y As Single)
-        Drag(form.GraphicsPanel1, Px(form.GraphicsPanel1, x), Px(form.GraphicsPanel1, y), Px(form.GraphicsPanel1, x), Px(form.GraphicsPanel1, y))
-    End Sub
 
     <Fact>
     Public Sub DeleteRemovesTheSelectedShape()
@@ -67,18 +60,11 @@ Public Class MainFormTests
             Dim p As GraphicsPanel = form.GraphicsPanel1
             form.ToolPanel1.FillCol = Color.Red
             Dim box As Box = DrawBox(form, 10, 10)
-            ClickTool(form, 3)
             Answer(True, Sub(f) CType(f, TextForm).TextBox1.Text = "保存")
-            Drag(p, Px(p, 40), Px(p, 10), Px(p, 80), Px(p, 30))
-            Dim image As String = NewFile("image.png")
-            Using img As New Bitmap(64, 64)
-                Graphics.FromImage(img).Clear(Color.Lime)
-                img.Save(image, Imaging.ImageFormat.Png)
-            End Using
-            ClickTool(form, 4)
-            p.OpenFileDialog1.FileName = image
+            Draw(form, 3, 40, 10, 80, 30)
+            p.OpenFileDialog1.FileName = LimeImage()
             Answer(True)
-            Drag(p, Px(p, 10), Px(p, 40), Px(p, 50), Px(p, 60))
+            Draw(form, 4, 10, 40, 50, 60)
             Dim before As Bitmap = Canvas(p)
             form.SaveFileDialog1.FileName = file
             Answer(True)

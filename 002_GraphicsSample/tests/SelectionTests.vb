@@ -23,15 +23,12 @@ Public Class SelectionTests
         Using form As MainForm = StartMainForm()
             Dim p As GraphicsPanel = form.GraphicsPanel1
             form.ToolPanel1.FillCol = Color.Red
-            ClickTool(form, 1)
-            Drag(p, Px(p, 10), Px(p, 10), Px(p, 40), Px(p, 30))
+            Draw(form, 1, 10, 10, 40, 30)
             form.ToolPanel1.FillCol = Color.Blue
-            ClickTool(form, 1)
-            Drag(p, Px(p, 20), Px(p, 20), Px(p, 50), Px(p, 40))
+            Dim front As GraphicBase = Draw(form, 1, 20, 20, 50, 40)
             form.ToolPanel1.FillCol = Color.Yellow
-            Dim front As Box = CType(Shapes(form)(1), Box)
 
-            Drag(p, Px(p, 25), Px(p, 25), Px(p, 35), Px(p, 30))
+            Drag(form, 25, 25, 35, 30)
             Assert.True(p.isSelected())
             Assert.Equal(Color.Blue, form.ToolPanel1.FillCol)
             Assert.True(form.DeleteMenu.Enabled)
@@ -39,7 +36,7 @@ Public Class SelectionTests
             Assert.InRange(front.Position.Y, 24.5F, 25.5F)
             Assert.True(HasColour(Canvas(p), New Rectangle(Px(p, 30) - 2, Px(p, 35), 5, 5), Color.Brown))
 
-            Drag(p, Px(p, 100), Px(p, 100), Px(p, 100), Px(p, 100))
+            Click(form, 100, 100)
             Assert.False(p.isSelected())
             Assert.False(form.DeleteMenu.Enabled)
         End Using
@@ -48,17 +45,14 @@ Public Class SelectionTests
     <Fact>
     Public Sub ColourDialogSetsTheColourForNewShapesAndTheSelectedOne()
         Using form As MainForm = StartMainForm()
-            Dim p As GraphicsPanel = form.GraphicsPanel1
             Dim tool As ToolPanel = form.ToolPanel1
             Answer(True, Sub(f) tool.ColorDialog1.Color = Color.Green)
             Raise(tool.FillColor, "OnDoubleClick", EventArgs.Empty)
             Assert.False(tool.FillColNone.Checked)
-            ClickTool(form, 1)
-            Drag(p, Px(p, 10), Px(p, 10), Px(p, 40), Px(p, 30))
-            Dim box As Box = CType(Shapes(form)(0), Box)
+            Dim box As GraphicBase = Draw(form, 1, 10, 10, 40, 30)
             Assert.Equal(Color.Green.ToArgb(), box.FillColor.ToArgb())
 
-            Drag(p, Px(p, 20), Px(p, 20), Px(p, 20), Px(p, 20))
+            Click(form, 20, 20)
             Answer(True, Sub(f) tool.ColorDialog1.Color = Color.Red)
             Raise(tool.LineColor, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(Color.Red.ToArgb(), box.LineColor.ToArgb())

@@ -4,12 +4,10 @@ Public Class StartTests
     Public Sub StartShowsAnEmptyDrawingWithBlackLinesAndNoFill()
         Using form As MainForm = StartMainForm()
             Assert.Equal("お絵かきサンプル", form.Text)
-            Assert.Equal(Color.Black, form.ToolPanel1.LineCol)
-            Assert.True(form.ToolPanel1.FillColNone.Checked)
+            Assert.Empty(Shapes(form))
+            Assert.Equal(Color.Black, form.GraphicsPanel1.LineColor)
             Assert.Equal(Color.Empty, form.GraphicsPanel1.FillColor)
-            Assert.False(form.GraphicsPanel1.isSelected())
-            Drag(form.GraphicsPanel1, 10, 10, 10, 10)
-            Assert.False(form.GraphicsPanel1.isSelected())
+            Assert.True(form.ToolPanel1.FillColNone.Checked)
         End Using
     End Sub
 
