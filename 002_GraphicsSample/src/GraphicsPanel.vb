@@ -87,14 +87,15 @@ Partial Public Class GraphicsPanel
     End Function
 
     ''' <summary>
-    ''' Throws away the shape being drawn and raises ResetTool so the host can reset its tool
-    ''' buttons.
+    ''' Throws away the shape being drawn, returns to no tool and raises ResetTool so the host can
+    ''' reset its tool buttons.
     ''' </summary>
     Private Sub CancelDrawing()
         If Not IsNothing(drawingObject) Then
             drawingObject.Dispose()
         End If
         drawingObject = Nothing
+        Tool = _Const.SelectedTool.None
         DrawPanel.Invalidate()
         RaiseEvent ResetTool()
     End Sub
