@@ -65,6 +65,7 @@ Public Class DrawingTests
             Dim title As Func(Of String) = Answer(False)
             Assert.Null(Draw(form, 3, 10, 10, 60, 40))
             Assert.Equal("テキストの入力", title())
+            Assert.Equal(_Const.SelectedTool.None, form.GraphicsPanel1.Tool)
         End Using
     End Sub
 
@@ -104,7 +105,7 @@ Public Class DrawingTests
 
     <Fact>
     Public Sub ImageToolDropsTheShapeOnAFileThatIsNoImageOrOnCancel()
-        Dim file As String = NewFile("text.png")
+        Dim file As String = NewFile("text.dat")
         IO.File.WriteAllText(file, "no image")
         Using form As MainForm = StartMainForm()
             form.GraphicsPanel1.OpenFileDialog1.FileName = file

@@ -94,9 +94,12 @@ Public Module Helpers
         Return IO.Path.Combine(folder, name)
     End Function
 
-    ''' <summary>A new lime green PNG file.</summary>
+    ''' <summary>
+    ''' A new lime green PNG file. Its name ends in .dat, as Mono's file dialog makes thumbnails of
+    ''' .png files on a thread that deadlocks with a dialog accepted at once.
+    ''' </summary>
     Public Function LimeImage() As String
-        Dim file As String = NewFile("image.png")
+        Dim file As String = NewFile("image.dat")
         Using img As New Bitmap(64, 64)
             Graphics.FromImage(img).Clear(Color.Lime)
             img.Save(file, Imaging.ImageFormat.Png)
