@@ -47,19 +47,20 @@ Public Class TextObject
                 Dim fo As Font
                 Try
                     ' If creating the named font throws, the generic monospace family is used at
-                    ' the same point size, given in millimetres as world units.
-                    fo = New Font(FontName, FontPt * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+                    ' the same point size.
+                    fo = New Font(FontName, FontPt, FontStyle.Regular, GraphicsUnit.Point)
                 Catch err As Exception
-                    fo = New Font(FontFamily.GenericMonospace, _fontpt * 25.4F / 72, FontStyle.Regular, GraphicsUnit.World)
+                    fo = New Font(FontFamily.GenericMonospace, _fontpt, FontStyle.Regular, GraphicsUnit.Point)
                 End Try
-                ' The text is laid out and wrapped inside rect. Mono's libgdiplus reads a layout
-                ' rectangle in pixels whatever the page unit, so the millimetres go into the world
-                ' transform and the page unit is pixels while the text is drawn.
-                Dim state As Drawing2D.GraphicsState = g.Save()
-                g.PageUnit = GraphicsUnit.Pixel
-                g.ScaleTransform(g.DpiX / 25.4F, g.DpiY / 25.4F, Drawing2D.MatrixOrder.Append)
-                g.DrawString(FontText, fo, br, rect)
-                g.Restore(state)
+                ' The text is laid out and wrapped inside rect. Mono's libgdiplus takes a layout
+                ' rectangle in device units whatever the page unit, so the text goes in as a path
+                ' in hundredths of a millimetre (whole units space the glyphs), its size turned from
+                ' points, and is scaled into the millimetres of every caller's page unit.
+                Dim path As New Drawing2D.GraphicsPath
+                path.AddString(FontText, fo.FontFamily, fo.Style, fo.SizeInPoints * 2540 / 72, RectangleF.FromLTRB(rect.Left * 100, rect.Top * 100, rect.Right * 100, rect.Bottom * 100), StringFormat.GenericDefault)
+                path.Transform(New Drawing2D.Matrix(0.01F, 0, 0, 0.01F, 0, 0))
+                g.FillPath(br, path)
+                path.Dispose()
             End If
         End If
     End Sub
