@@ -17,6 +17,19 @@ Public Class MainForm
 
     Public Sub New()
         InitializeComponent()
+        ' Mono's print preview leaves its print button (the first on its ToolBar) unimplemented,
+        ' so that button prints the document here.
+        For Each bar As ToolBar In PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+            AddHandler bar.ButtonClick, AddressOf PreviewToolBar_ButtonClick
+        Next
+    End Sub
+
+    Private Sub PreviewToolBar_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If CType(sender, ToolBar).Buttons.IndexOf(e.Button) = 0 Then
+            ' The preview leaves its own print controller on the document.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
+            PrintDocument1.Print()
+        End If
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
