@@ -130,6 +130,18 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub ThePreviewsPrintButtonPrintsOnThePrinter()
+        Using form As MainForm = StartMainForm()
+            Dim printed As Boolean = False
+            AddHandler form.PrintDocument1.PrintPage, Sub(s, e) printed = printed OrElse Not form.PrintDocument1.PrintController.IsPreview
+            Dim bar As ToolBar = form.PrintPreviewDialog1.Controls.OfType(Of ToolBar)().First()
+            Answer(False, Sub(f) Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(0))))
+            form.PrintMenu.PerformClick()
+            Assert.True(printed)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheWindow()
         Dim form As MainForm = StartMainForm()
         form.ExitMenu.PerformClick()
