@@ -15,6 +15,12 @@ namespace DriveSpace
             return bytes / 1000000000.0;
         }
 
+        // Free space moves a little while the tests run.
+        private static void AssertNear(double expected, string actual)
+        {
+            Assert.InRange(double.Parse(actual), expected - 0.1, expected + 0.1);
+        }
+
         [Fact]
         public void LoadListsTheDrivesAndTheDriveCProperties()
         {
@@ -37,7 +43,7 @@ namespace DriveSpace
                 form.ComboBox1.SelectedIndex = 0;
                 var drive = new DriveInfo((string)form.ComboBox1.Items[0]);
                 Assert.EndsWith("GB", form.Label1.Text);
-                Assert.Equal(GB(drive.AvailableFreeSpace), double.Parse(form.Label1.Text.Replace("GB", "")), 1);
+                AssertNear(GB(drive.AvailableFreeSpace), form.Label1.Text.Replace("GB", ""));
             }
         }
 
@@ -54,10 +60,10 @@ namespace DriveSpace
                 var drive = new DriveInfo(drives[0]);
                 string[] parts = labels[0].Text.Split(new[] { " : ", "GB / ", "GB", "%" }, StringSplitOptions.RemoveEmptyEntries);
                 Assert.Equal(drives[0], parts[0]);
-                Assert.Equal(GB(drive.AvailableFreeSpace), double.Parse(parts[1]), 1);
-                Assert.Equal(GB(drive.TotalSize), double.Parse(parts[2]), 1);
+                AssertNear(GB(drive.AvailableFreeSpace), parts[1]);
+                AssertNear(GB(drive.TotalSize), parts[2]);
                 double percent = 100.0 * drive.AvailableFreeSpace / drive.TotalSize;
-                Assert.Equal(percent, double.Parse(parts[3]), 1);
+                AssertNear(percent, parts[3]);
 
                 // The first bar is at y 80: the used share of 100 px in BlueViolet, the rest Azure.
                 using (var bmp = new Bitmap(form.GroupBox1.Width, form.GroupBox1.Height))
