@@ -14,12 +14,12 @@
         gcollection.Remove(obj)
     End Sub
     ''' <summary>
-    ''' Swaps the shape with the one after it, bringing it one step forward. The last item stays
-    ''' put.
+    ''' Swaps the shape with the one after it, bringing it one step forward. The last item, and a
+    ''' shape not in the list (index -1), stay put.
     ''' </summary>
     Public Sub PreviousObject(ByVal obj As GraphicBase)
         Dim Index As Int32 = gcollection.IndexOf(obj)
-        If Index <= gcollection.Count - 2 Then
+        If Index >= 0 And Index <= gcollection.Count - 2 Then
             Dim other As Object = gcollection.Item(Index + 1)
             gcollection.Item(Index + 1) = obj
             gcollection.Item(Index) = other

@@ -35,6 +35,7 @@ Public Class RulesTests
         objects.AddObject(b)
         objects.PreviousObject(b)
         objects.BehindObject(a)
+        objects.PreviousObject(New Box)
         objects.BehindObject(New Box)
         Assert.Equal(New Object() {a, b}, Shapes(objects).ToArray())
     End Sub
