@@ -121,6 +121,7 @@ Public Class MainForm
                 Dim st As Stream = OpenFileDialog1.OpenFile()
                 ' 逆シリアル化
                 Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter()
+                formatter.Binder = New DrawingBinder
                 Dim obj As GraphicsObjects
                 ' Mono's SoapFormatter reads for ever when the root holds no SOAP Body, so such a
                 ' file fails here, like any other file that is no drawing.

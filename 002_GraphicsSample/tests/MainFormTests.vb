@@ -91,13 +91,22 @@ Public Class MainFormTests
     Public Sub OpeningAFileThatIsNoDrawingSaysSoAndKeepsTheDrawing()
         Dim file As String = NewFile("other.xml")
         IO.File.WriteAllText(file, "<root/>")
+        ' A drawing that holds a class of another assembly is refused too.
+        Dim foreign As String = NewFile("foreign.xml")
+        Dim drawing As New GraphicsObjects
+        drawing.AddObject(New ForeignShape)
+        Using st As IO.Stream = IO.File.Create(foreign)
+            Call New Runtime.Serialization.Formatters.Soap.SoapFormatter().Serialize(st, drawing)
+        End Using
         Using form As MainForm = StartMainForm()
             Dim box As Box = DrawBox(form, 10, 10)
-            form.OpenFileDialog1.FileName = file
-            Answer(True)
-            Dim message As Func(Of String) = Answer(True)
-            form.OpenMenu.PerformClick()
-            Assert.NotNull(message())
+            For Each name As String In {file, foreign}
+                form.OpenFileDialog1.FileName = name
+                Answer(True)
+                Dim message As Func(Of String) = Answer(True)
+                form.OpenMenu.PerformClick()
+                Assert.NotNull(message())
+            Next
             Assert.Equal(New Object() {box}, Shapes(form).ToArray())
         End Using
     End Sub
@@ -148,4 +157,11 @@ Public Class MainFormTests
         Assert.True(form.IsDisposed)
     End Sub
 
+End Class
+
+<Serializable()> Public Class ForeignShape
+    Inherits GraphicBase
+
+    Public Overrides Sub Draw(ByVal g As Graphics, ByVal isPreview As Boolean)
+    End Sub
 End Class
