@@ -116,9 +116,10 @@ Public Class MainForm
 
     Private Sub OpenMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMenu.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            Dim st As Stream = Nothing
             Try
                 ' ロードする
-                Dim st As Stream = OpenFileDialog1.OpenFile()
+                st = OpenFileDialog1.OpenFile()
                 ' 逆シリアル化
                 Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter()
                 formatter.Binder = New DrawingBinder
@@ -136,6 +137,7 @@ Public Class MainForm
                 ToolPanel1.FillCol = System.Drawing.Color.Empty
 
             Catch ex As Exception
+                If Not IsNothing(st) Then st.Close()
                 MsgBox("ファイルの読み込みに失敗しました")
             End Try
         End If
