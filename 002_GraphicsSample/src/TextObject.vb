@@ -57,10 +57,14 @@ Public Class TextObject
                 ' in hundredths of a millimetre (whole units space the glyphs), its size turned from
                 ' points, and is scaled into the millimetres of every caller's page unit.
                 Dim path As New Drawing2D.GraphicsPath
+                Dim scale As New Drawing2D.Matrix(0.01F, 0, 0, 0.01F, 0, 0)
                 path.AddString(FontText, fo.FontFamily, fo.Style, fo.SizeInPoints * 2540 / 72, RectangleF.FromLTRB(rect.Left * 100, rect.Top * 100, rect.Right * 100, rect.Bottom * 100), StringFormat.GenericDefault)
-                path.Transform(New Drawing2D.Matrix(0.01F, 0, 0, 0.01F, 0, 0))
+                path.Transform(scale)
                 g.FillPath(br, path)
+                scale.Dispose()
                 path.Dispose()
+                fo.Dispose()
+                br.Dispose()
             End If
         End If
     End Sub
