@@ -88,6 +88,7 @@ namespace DriveSpace {
 
                 //ドライブの総サイズを返します。
                 drvsize[j] = Convert.ToDouble(Convert.ToDecimal(mngtObj.Properties["Size"].Value));
+                mngtObj.Dispose();
                 
                 // A drive with zero size or zero free space gets 0 percent, so drives reporting no
                 // size never divide by zero; a full drive also shows 0.
@@ -126,6 +127,7 @@ namespace DriveSpace {
 
             // Dividing by 10^9 gives decimal gigabytes, not 2^30 units.
             Label1.Text = Strings.Format((Convert.ToDecimal(mngtObj.Properties["FreeSpace"].Value)) / 1000000000m, "###.00") + "GB";
+            mngtObj.Dispose();
        
         }
 
@@ -157,8 +159,10 @@ namespace DriveSpace {
                     // Math.Round(74.6) = 75 pixels over the 100-pixel Azure background.
                     drawrect = new Rectangle(x, y, (int)Math.Round(100.0 - percent[i]), 30);
                     e.Graphics.FillRectangle(brush, drawrect);
+                    brush.Dispose();
                 }
             }
+            drawbrush.Dispose();
         }
 
 

@@ -8,7 +8,7 @@ using System.IO;
 
 namespace System.Management
 {
-    public class ManagementObject
+    public class ManagementObject : IDisposable
     {
         private readonly PropertyDataCollection properties = new PropertyDataCollection();
 
@@ -34,6 +34,11 @@ namespace System.Management
         public PropertyDataCollection Properties
         {
             get { return properties; }
+        }
+
+        // DriveInfo holds no handle, so there is nothing to release.
+        public void Dispose()
+        {
         }
 
         // A drive's device id is the first two characters of its name: "C:\" gives "C:", "/" gives "/".
