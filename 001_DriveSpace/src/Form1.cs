@@ -56,10 +56,8 @@ namespace DriveSpace {
             }
             //c:ドライブのプロパティを表示します
             ManagementObject mngtobj = new ManagementObject("win32_logicaldisk.deviceid=\"c:\"");
-            PropertyData pd;
 
-            foreach (var _pd in mngtobj.Properties) {
-                pd = _pd;
+            foreach (PropertyData pd in mngtobj.Properties) {
                 ListBox1.Items.Add(pd.Name);
             }
         }
