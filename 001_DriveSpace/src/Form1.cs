@@ -82,10 +82,10 @@ namespace DriveSpace {
                 ManagementObject mngtObj = new ManagementObject(path);
 
                 //ドライブの空き容量を返します。
-                drvspace[j] = Convert.ToDouble(Convert.ToDecimal(mngtObj.Properties["FreeSpace"].Value));
+                drvspace[j] = Convert.ToDouble(mngtObj.Properties["FreeSpace"].Value);
 
                 //ドライブの総サイズを返します。
-                drvsize[j] = Convert.ToDouble(Convert.ToDecimal(mngtObj.Properties["Size"].Value));
+                drvsize[j] = Convert.ToDouble(mngtObj.Properties["Size"].Value);
                 mngtObj.Dispose();
                 
                 // A drive with zero size or zero free space gets 0 percent, so drives reporting no
