@@ -189,11 +189,11 @@ namespace DriveSpace {
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set {
                 if (_ComboBox1 != null) {
-                    _ComboBox1.SelectedIndexChanged -= ComboBox1_SelectedIndexChanged_1;
+                    _ComboBox1.SelectedIndexChanged -= ComboBox1_SelectedIndexChanged;
                 }
                 _ComboBox1 = value;
                 if (_ComboBox1 != null) {
-                    _ComboBox1.SelectedIndexChanged += ComboBox1_SelectedIndexChanged_1;
+                    _ComboBox1.SelectedIndexChanged += ComboBox1_SelectedIndexChanged;
                 }
             }
         }

@@ -114,7 +114,7 @@ namespace DriveSpace {
             GroupBox1.Refresh();
         }
 
-        private void ComboBox1_SelectedIndexChanged_1(object sender, System.EventArgs e)
+        private void ComboBox1_SelectedIndexChanged(object sender, System.EventArgs e)
         {
             string path;
             string Selected_Drive = Strings.Left(Convert.ToString(ComboBox1.SelectedItem), 2);
