@@ -1,5 +1,3 @@
-using Microsoft.VisualBasic.CompilerServices;
-
 namespace DriveSpace {
 
     public partial class Form1 : System.Windows.Forms.Form

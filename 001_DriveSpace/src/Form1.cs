@@ -3,7 +3,6 @@ using System.Drawing;
 using System.Management;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace DriveSpace {
     public partial class Form1 : Form
