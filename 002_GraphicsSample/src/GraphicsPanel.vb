@@ -77,13 +77,13 @@ Partial Public Class GraphicsPanel
     ''' </summary>
     Private Function pix2mm(ByVal dot As Point) As PointF
         Dim g As Graphics = DrawPanel.CreateGraphics
-        Dim PointFArray(0) As PointF
+        Dim mm As PointF
 
         ' A pixel is 25.4 / DPI millimetres. Paint translates after setting the page unit, so
         ' scrolloffset, and with it each scroll bar value, counts in millimetres and is added back.
-        PointFArray(0) = New PointF(dot.X * 25.4F / g.DpiX + scrolloffset.X, dot.Y * 25.4F / g.DpiY + scrolloffset.Y)
+        mm = New PointF(dot.X * 25.4F / g.DpiX + scrolloffset.X, dot.Y * 25.4F / g.DpiY + scrolloffset.Y)
         g.Dispose()
-        Return PointFArray(0)
+        Return mm
     End Function
 
     ''' <summary>
