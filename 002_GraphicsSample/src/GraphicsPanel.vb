@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 Partial Public Class GraphicsPanel
 
     Public Event ResetTool()
